@@ -4,34 +4,33 @@ Imports Host
 <Assembly: Apartment(Threading.ApartmentState.STA)>
 
 ''' <summary>
-''' Starts the stand-in host on a file made by the test, opens plug-ins from its menu and answers
-''' the dialogs they show.
+''' Starts the stand-in host on a file made by the test, opens a plug-in from its menu and answers
+''' the dialogs that the plug-in shows.
 ''' </summary>
 Public MustInherit Class Harness
     Protected Host As HostForm
     Protected FilePath As String
+    Protected Plugin As Form
 
-    Protected Function StartHost(ByVal bytes() As Byte, Optional ByVal eu As Boolean = False) As HostForm
+    Protected Sub StartHost(ByVal bytes() As Byte, Optional ByVal eu As Boolean = False)
         FilePath = Path.GetTempFileName()
         File.WriteAllBytes(FilePath, bytes)
         Host = New HostForm(FilePath, eu)
         Host.Show()
-        Return Host
-    End Function
+    End Sub
 
     Protected Function MenuItem(ByVal text As String) As ToolStripMenuItem
         Return Host.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = text)
     End Function
 
-    ''' <summary>Clicks the plug-in's menu item and returns the form it shows.</summary>
-    Protected Function Open(ByVal text As String) As Form
+    ''' <summary>Clicks the plug-in's menu item and keeps the form that it shows in Plugin.</summary>
+    Protected Sub Open(ByVal text As String)
         MenuItem(text).PerformClick()
-        Application.DoEvents()
-        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f IsNot Host AndAlso f.Visible)
-    End Function
+        Plugin = Application.OpenForms.Cast(Of Form).Single(Function(f) f IsNot Host AndAlso f.Visible)
+    End Sub
 
-    Protected Shared Function Ctl(Of T As Control)(ByVal form As Form, ByVal name As String) As T
-        Return CType(form.Controls.Find(name, True).Single(), T)
+    Protected Function Ctl(Of T As Control)(ByVal name As String) As T
+        Return CType(Plugin.Controls.Find(name, True).Single(), T)
     End Function
 
     ''' <summary>Answers the next modal dialog with answer, from a timer started before the click.</summary>
@@ -44,6 +43,21 @@ Public MustInherit Class Harness
                                    answer(dialog)
                                End Sub
         timer.Start()
+    End Sub
+
+    ''' <summary>Clicks button and answers the save or folder dialog that it shows with path.</summary>
+    Protected Shared Sub ClickChoosing(ByVal button As Button, ByVal path As String)
+        Answer(Sub(d)
+                   Dim name = d.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If name Is Nothing Then
+                       Dim owner = d.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                       CType(owner.GetValue(d), FolderBrowserDialog).SelectedPath = path
+                   Else
+                       name.Text = path
+                   End If
+                   CType(d.AcceptButton, Button).PerformClick()
+               End Sub)
+        button.PerformClick()
     End Sub
 
     <TearDown>
