@@ -8,6 +8,7 @@ Imports Host
 ''' the dialogs that the plug-in shows.
 ''' </summary>
 Public MustInherit Class Harness
+    Const Hidden = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
     Protected Host As HostForm
     Protected FilePath As String
     Protected Plugin As Form
@@ -50,8 +51,7 @@ Public MustInherit Class Harness
         Answer(Sub(d)
                    Dim name = d.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                    If name Is Nothing Then
-                       Dim owner = d.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                       CType(owner.GetValue(d), FolderBrowserDialog).SelectedPath = path
+                       CType(d.GetType().GetField("owner", Hidden).GetValue(d), FolderBrowserDialog).SelectedPath = path
                    Else
                        name.Text = path
                    End If
@@ -59,6 +59,17 @@ Public MustInherit Class Harness
                End Sub)
         button.PerformClick()
     End Sub
+
+    ''' <summary>Runs action and returns the text of the message box that it shows.</summary>
+    Protected Shared Function MessageShownBy(ByVal action As Action) As String
+        Dim message As String = Nothing
+        Answer(Sub(d)
+                   message = CStr(d.GetType().GetField("msgbox_text", Hidden).GetValue(d))
+                   CType(d.AcceptButton, Button).PerformClick()
+               End Sub)
+        action()
+        Return message
+    End Function
 
     <TearDown>
     Public Sub CloseAll()

@@ -82,6 +82,7 @@ Public Class Form1
             TextBox1.BackColor = System.Drawing.Color.White
             listaddress = CUInt("&H" & TextBox1.Text)
             BitConverter.GetBytes(listaddress + &H400000UI).CopyTo(ObjHost.file, lvladdress + 4)
+            If listaddress = 0 Then BitConverter.GetBytes(0UI).CopyTo(ObjHost.file, lvladdress + 4)
             If listaddress <> 0 Then LoadData2()
         Else
             TextBox1.BackColor = Drawing.Color.Salmon
@@ -101,6 +102,7 @@ Public Class Form1
                 NumericUpDown2.Value = BitConverter.ToUInt32(ObjHost.file, texlistaddress + 4)
             End If
             BitConverter.GetBytes(UInt32.Parse(ObjAddr.Text, Globalization.NumberStyles.HexNumber) + &H400000UI).CopyTo(ObjHost.file, objaddress + 4)
+            If texlistaddress = 0 Then BitConverter.GetBytes(0UI).CopyTo(ObjHost.file, objaddress + 4)
         Else
             ObjAddr.BackColor = Drawing.Color.Salmon
         End If
