@@ -134,6 +134,93 @@ Public Class AnimationSwitch
                 TableLayoutPanel3.Controls.Add(KnuxLabel, 0, i)
             Next
             TableLayoutPanel3.ResumeLayout()
+            TableLayoutPanel4.SuspendLayout()
+            'First, remove all controls
+            TableLayoutPanel4.Controls.Clear()
+            AmyAddresses = New Collection(Of AddressLabelPair)
+            With My.Resources.Resources.AmyAnimationAddresses
+                For Each Adr In .Split(vbCr)
+                    AmyAddresses.Add(New AddressLabelPair(Adr))
+                Next
+            End With
+            For i = 0 To AmyAddresses.Count - 1
+                Dim AmyBox As New ComboBox
+                AmyBox.DropDownStyle = ComboBoxStyle.DropDownList
+                AmyBox.Dock = DockStyle.Fill
+                With AmyBox
+                    .Items.AddRange(My.Resources.Resources.AmyAnimationList.Split(vbCr))
+                    .SelectedIndex = ObjHost.file(ObjHost.AdjustEU(AmyAddresses(i).Address, 80))
+                End With
+                AddHandler AmyBox.SelectedIndexChanged, AddressOf Combobox_SelectedIndexChanged_A
+                TableLayoutPanel4.Controls.Add(AmyBox, 1, i)
+                Dim AmyLabel As New Label
+                With AmyLabel
+                    .Text = AmyAddresses(i).Label & ":"
+                    .AutoEllipsis = True
+                    .TextAlign = System.Drawing.ContentAlignment.BottomLeft
+                    .Dock = DockStyle.Fill
+                End With
+                TableLayoutPanel4.Controls.Add(AmyLabel, 0, i)
+            Next
+            TableLayoutPanel4.ResumeLayout()
+            TableLayoutPanel5.SuspendLayout()
+            'First, remove all controls
+            TableLayoutPanel5.Controls.Clear()
+            GammaAddresses = New Collection(Of AddressLabelPair)
+            With My.Resources.Resources.GammaAnimationAddresses
+                For Each Adr In .Split(vbCr)
+                    GammaAddresses.Add(New AddressLabelPair(Adr))
+                Next
+            End With
+            For i = 0 To GammaAddresses.Count - 1
+                Dim GammaBox As New ComboBox
+                GammaBox.DropDownStyle = ComboBoxStyle.DropDownList
+                GammaBox.Dock = DockStyle.Fill
+                With GammaBox
+                    .Items.AddRange(My.Resources.Resources.GammaAnimationList.Split(vbCr))
+                    .SelectedIndex = ObjHost.file(ObjHost.AdjustEU(GammaAddresses(i).Address, 80))
+                End With
+                AddHandler GammaBox.SelectedIndexChanged, AddressOf Combobox_SelectedIndexChanged_E
+                TableLayoutPanel5.Controls.Add(GammaBox, 1, i)
+                Dim GammaLabel As New Label
+                With GammaLabel
+                    .Text = GammaAddresses(i).Label & ":"
+                    .AutoEllipsis = True
+                    .TextAlign = System.Drawing.ContentAlignment.BottomLeft
+                    .Dock = DockStyle.Fill
+                End With
+                TableLayoutPanel5.Controls.Add(GammaLabel, 0, i)
+            Next
+            TableLayoutPanel5.ResumeLayout()
+            TableLayoutPanel6.SuspendLayout()
+            'First, remove all controls
+            TableLayoutPanel6.Controls.Clear()
+            BigAddresses = New Collection(Of AddressLabelPair)
+            With My.Resources.Resources.BigAnimationAddresses
+                For Each Adr In .Split(vbCr)
+                    BigAddresses.Add(New AddressLabelPair(Adr))
+                Next
+            End With
+            For i = 0 To BigAddresses.Count - 1
+                Dim BigBox As New ComboBox
+                BigBox.DropDownStyle = ComboBoxStyle.DropDownList
+                BigBox.Dock = DockStyle.Fill
+                With BigBox
+                    .Items.AddRange(My.Resources.Resources.BigAnimationList.Split(vbCr))
+                    .SelectedIndex = ObjHost.file(ObjHost.AdjustEU(BigAddresses(i).Address, 80))
+                End With
+                AddHandler BigBox.SelectedIndexChanged, AddressOf Combobox_SelectedIndexChanged_B
+                TableLayoutPanel6.Controls.Add(BigBox, 1, i)
+                Dim BigLabel As New Label
+                With BigLabel
+                    .Text = BigAddresses(i).Label & ":"
+                    .AutoEllipsis = True
+                    .TextAlign = System.Drawing.ContentAlignment.BottomLeft
+                    .Dock = DockStyle.Fill
+                End With
+                TableLayoutPanel6.Controls.Add(BigLabel, 0, i)
+            Next
+            TableLayoutPanel6.ResumeLayout()
             Me.ResumeLayout()
         End If
     End Sub
