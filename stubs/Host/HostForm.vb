@@ -11,12 +11,13 @@ Public Class HostForm
     Private ReadOnly eu As Boolean
     Private freeStart As Integer
     Private ReadOnly menu As New MenuStrip
+    Private ReadOnly folder As String = IO.Path.GetDirectoryName(GetType(HostForm).Assembly.Location)
 
     Public Property file As Byte() Implements IHost.file
 
     Public ReadOnly Property DataFolder As String Implements IHost.DataFolder
         Get
-            Return IO.Path.Combine(IO.Path.GetDirectoryName(GetType(HostForm).Assembly.Location), "data")
+            Return IO.Path.Combine(folder, "data")
         End Get
     End Property
 
@@ -40,7 +41,7 @@ Public Class HostForm
         menu.Items.Add(fileMenu)
         MainMenuStrip = menu
         Controls.Add(menu)
-        For Each dll In Directory.GetFiles(IO.Path.GetDirectoryName(GetType(HostForm).Assembly.Location), "*.dll")
+        For Each dll In Directory.GetFiles(folder, "*.dll")
             For Each t In Assembly.LoadFrom(dll).GetTypes()
                 If GetType(IPlugin).IsAssignableFrom(t) AndAlso t.IsClass AndAlso Not t.IsAbstract Then
                     CType(Activator.CreateInstance(t), IPlugin).Initialize(Me)
