@@ -38,8 +38,9 @@ Public Class LvlTexListTests
         recordA = Put(&H20000UI, Ptr(listA))
         recordB = Put(&H30201UI, Ptr(listB))
         recordC = Put(&H1UI, 0)
-        For Each record In {recordA, recordB, recordC}
-            BitConverter.GetBytes(Ptr(record)).CopyTo(bytes, Table + 4 * Array.IndexOf({recordA, recordB, recordC}, record))
+        Dim records = {recordA, recordB, recordC}
+        For i = 0 To records.Length - 1
+            BitConverter.GetBytes(Ptr(records(i))).CopyTo(bytes, Table + 4 * i)
         Next
         ' The texture lists come last, so that the free run starts right after them.
         BitConverter.GetBytes(Ptr(nextFree)).CopyTo(bytes, headerA)
