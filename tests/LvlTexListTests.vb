@@ -123,6 +123,14 @@ Public Class LvlTexListTests
         Ctl(Of NumericUpDown)("NumericUpDown1").Value = 1
         Ctl(Of Button)("Button2").PerformClick()
         Assert.That({U32(listA + 8), U32(listA + 12)}, [Is].EqualTo({Ptr(textA), Ptr(headerA)}))
+        ' An entry with no text and no texture list pastes as two zero pointers.
+        ChooseLevel(2, 1)
+        Ctl(Of NumericUpDown)("NumericUpDown1").Value = 1
+        Ctl(Of Button)("Button1").PerformClick()
+        Ctl(Of NumericUpDown)("NumericUpDown1").Value = 0
+        Ctl(Of Button)("Button2").PerformClick()
+        Assert.That({U32(listB), U32(listB + 4)}, [Is].EqualTo({0, 0}))
+        Assert.That(Host.Visible)
     End Sub
 
     <Test>

@@ -137,7 +137,7 @@ Public Class Form1
                 Case "textureaddr" : ObjAddr.Text = line.Split("=")(1)
                 Case "textaddr"
                     TextAddr.Text = line.Split("=")(1)
-                    Label2.Text = ObjHost.GetCString(BitConverter.ToUInt32(ObjHost.file, objaddress) - &H400000UI)
+                    If BitConverter.ToUInt32(ObjHost.file, objaddress) <> 0 Then Label2.Text = ObjHost.GetCString(BitConverter.ToUInt32(ObjHost.file, objaddress) - &H400000UI)
             End Select
         Next
     End Sub

@@ -34,6 +34,8 @@ Public Class HostForm
         While freeStart > 0 AndAlso file(freeStart - 1) = 0
             freeStart -= 1
         End While
+        ' The zero byte right after the last data may end a string, so the free run starts after it.
+        freeStart += 1
         Text = fileName
         Width = 640
         Dim fileMenu As New ToolStripMenuItem("&File")
