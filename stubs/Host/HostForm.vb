@@ -7,10 +7,9 @@ Public Class HostForm
     Inherits Form
     Implements IHost
 
-    Private ReadOnly fileName As String
     Private ReadOnly eu As Boolean
     Private freeStart As Integer
-    Private ReadOnly menu As New MenuStrip
+    Private ReadOnly menuBar As New MenuStrip
     Private ReadOnly folder As String = IO.Path.GetDirectoryName(GetType(HostForm).Assembly.Location)
 
     Public Property file As Byte() Implements IHost.file
@@ -26,7 +25,6 @@ Public Class HostForm
     ''' the assemblies beside this one.
     ''' </summary>
     Public Sub New(ByVal fileName As String, ByVal eu As Boolean)
-        Me.fileName = fileName
         Me.eu = eu
         file = IO.File.ReadAllBytes(fileName)
         ' The free space is the run of zero bytes at the end of the file.
@@ -40,9 +38,9 @@ Public Class HostForm
         Width = 640
         Dim fileMenu As New ToolStripMenuItem("&File")
         fileMenu.DropDownItems.Add("&Save", Nothing, Sub() IO.File.WriteAllBytes(fileName, file))
-        menu.Items.Add(fileMenu)
-        MainMenuStrip = menu
-        Controls.Add(menu)
+        menuBar.Items.Add(fileMenu)
+        MainMenuStrip = menuBar
+        Controls.Add(menuBar)
         For Each dll In Directory.GetFiles(folder, "*.dll")
             For Each t In Assembly.LoadFrom(dll).GetTypes()
                 If GetType(IPlugin).IsAssignableFrom(t) AndAlso t.IsClass AndAlso Not t.IsAbstract Then
@@ -55,11 +53,11 @@ Public Class HostForm
     Public Sub AddMenuItem(ByVal text As String, ByVal form As Form) Implements IHost.AddMenuItem
         Dim item As New ToolStripMenuItem(text) With {.CheckOnClick = True, .Tag = form}
         AddHandler item.CheckedChanged, Sub() If item.Checked Then form.Show() Else form.Hide()
-        menu.Items.Add(item)
+        menuBar.Items.Add(item)
     End Sub
 
     Public Sub UncheckMenuItem(ByVal form As Form) Implements IHost.UncheckMenuItem
-        For Each item As ToolStripItem In menu.Items
+        For Each item As ToolStripItem In menuBar.Items
             If item.Tag Is form Then CType(item, ToolStripMenuItem).Checked = False
         Next
     End Sub
