@@ -190,7 +190,7 @@ Public Class Form1
                     While objhost.file(ptr + size) > 0
                         size += 1
                     End While
-                    If snum > 0 Then text &= Environment.NewLine
+                    If snum > 1 Then text &= Environment.NewLine
                     text &= GetString(ptr, size)
                 End If
             Next
@@ -250,7 +250,7 @@ Public Class Form1
                         While objhost.file(ptr + size) > 0
                             size += 1
                         End While
-                        If snum > 0 Then text &= Environment.NewLine
+                        If snum > 1 Then text &= Environment.NewLine
                         text &= GetString(ptr, size)
                     End If
                 Next
@@ -350,7 +350,7 @@ Public Class Form1
                 While objhost.file(ptr + size) > 0
                     size += 1
                 End While
-                If lnum > 0 Then text &= Environment.NewLine
+                If lnum > 1 Then text &= Environment.NewLine
                 text &= GetString(ptr, size)
             Next
             IO.File.WriteAllText(sfd.FileName, text, Encoding.Unicode)
