@@ -38,6 +38,9 @@ Public Class AnimationSwitch
             ' per control.
             TableLayoutPanel1.SuspendLayout()
             'First, remove all controls
+            For Each c As Control In TableLayoutPanel1.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
             TableLayoutPanel1.Controls.Clear()
             ' The table is rebuilt on every show so each list reflects the file's current bytes
             ' rather than a stale copy.
@@ -78,6 +81,9 @@ Public Class AnimationSwitch
             TableLayoutPanel1.ResumeLayout()
             TableLayoutPanel2.SuspendLayout()
             'First, remove all controls
+            For Each c As Control In TableLayoutPanel2.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
             TableLayoutPanel2.Controls.Clear()
             TailsAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.TailsAnimationAddresses
@@ -107,6 +113,9 @@ Public Class AnimationSwitch
             TableLayoutPanel2.ResumeLayout()
             TableLayoutPanel3.SuspendLayout()
             'First, remove all controls
+            For Each c As Control In TableLayoutPanel3.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
             TableLayoutPanel3.Controls.Clear()
             KnuxAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.KnuxAnimationAddresses
@@ -136,6 +145,9 @@ Public Class AnimationSwitch
             TableLayoutPanel3.ResumeLayout()
             TableLayoutPanel4.SuspendLayout()
             'First, remove all controls
+            For Each c As Control In TableLayoutPanel4.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
             TableLayoutPanel4.Controls.Clear()
             AmyAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.AmyAnimationAddresses
@@ -165,6 +177,9 @@ Public Class AnimationSwitch
             TableLayoutPanel4.ResumeLayout()
             TableLayoutPanel5.SuspendLayout()
             'First, remove all controls
+            For Each c As Control In TableLayoutPanel5.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
             TableLayoutPanel5.Controls.Clear()
             GammaAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.GammaAnimationAddresses
@@ -194,6 +209,9 @@ Public Class AnimationSwitch
             TableLayoutPanel5.ResumeLayout()
             TableLayoutPanel6.SuspendLayout()
             'First, remove all controls
+            For Each c As Control In TableLayoutPanel6.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
             TableLayoutPanel6.Controls.Clear()
             BigAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.BigAnimationAddresses
