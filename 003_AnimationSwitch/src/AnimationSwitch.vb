@@ -28,6 +28,15 @@ Public Class AnimationSwitch
         ObjHost = host
         ObjHost.AddMenuItem("A&nimation Switch", Me)
     End Sub
+    ''' <summary>
+    ''' Disposes the table's drop-downs and labels, so that rebuilding the table on every show frees
+    ''' their window handles.
+    ''' </summary>
+    Private Sub DisposeRows(ByVal table As TableLayoutPanel)
+        For Each c As Control In table.Controls.Cast(Of Control).ToArray()
+            c.Dispose()
+        Next
+    End Sub
     'When this form shows, we add the controls we need for the particular tab
     Private Sub ActionSwitch_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         'Check to make sure the form is being shown and not hidden
@@ -38,9 +47,7 @@ Public Class AnimationSwitch
             ' per control.
             TableLayoutPanel1.SuspendLayout()
             'First, remove all controls
-            For Each c As Control In TableLayoutPanel1.Controls.Cast(Of Control).ToArray()
-                c.Dispose()
-            Next
+            DisposeRows(TableLayoutPanel1)
             TableLayoutPanel1.Controls.Clear()
             ' The table is rebuilt on every show so each list reflects the file's current bytes
             ' rather than a stale copy.
@@ -81,9 +88,7 @@ Public Class AnimationSwitch
             TableLayoutPanel1.ResumeLayout()
             TableLayoutPanel2.SuspendLayout()
             'First, remove all controls
-            For Each c As Control In TableLayoutPanel2.Controls.Cast(Of Control).ToArray()
-                c.Dispose()
-            Next
+            DisposeRows(TableLayoutPanel2)
             TableLayoutPanel2.Controls.Clear()
             TailsAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.TailsAnimationAddresses
@@ -113,9 +118,7 @@ Public Class AnimationSwitch
             TableLayoutPanel2.ResumeLayout()
             TableLayoutPanel3.SuspendLayout()
             'First, remove all controls
-            For Each c As Control In TableLayoutPanel3.Controls.Cast(Of Control).ToArray()
-                c.Dispose()
-            Next
+            DisposeRows(TableLayoutPanel3)
             TableLayoutPanel3.Controls.Clear()
             KnuxAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.KnuxAnimationAddresses
@@ -145,9 +148,7 @@ Public Class AnimationSwitch
             TableLayoutPanel3.ResumeLayout()
             TableLayoutPanel4.SuspendLayout()
             'First, remove all controls
-            For Each c As Control In TableLayoutPanel4.Controls.Cast(Of Control).ToArray()
-                c.Dispose()
-            Next
+            DisposeRows(TableLayoutPanel4)
             TableLayoutPanel4.Controls.Clear()
             AmyAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.AmyAnimationAddresses
@@ -177,9 +178,7 @@ Public Class AnimationSwitch
             TableLayoutPanel4.ResumeLayout()
             TableLayoutPanel5.SuspendLayout()
             'First, remove all controls
-            For Each c As Control In TableLayoutPanel5.Controls.Cast(Of Control).ToArray()
-                c.Dispose()
-            Next
+            DisposeRows(TableLayoutPanel5)
             TableLayoutPanel5.Controls.Clear()
             GammaAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.GammaAnimationAddresses
@@ -209,9 +208,7 @@ Public Class AnimationSwitch
             TableLayoutPanel5.ResumeLayout()
             TableLayoutPanel6.SuspendLayout()
             'First, remove all controls
-            For Each c As Control In TableLayoutPanel6.Controls.Cast(Of Control).ToArray()
-                c.Dispose()
-            Next
+            DisposeRows(TableLayoutPanel6)
             TableLayoutPanel6.Controls.Clear()
             BigAddresses = New Collection(Of AddressLabelPair)
             With My.Resources.Resources.BigAnimationAddresses
