@@ -145,7 +145,7 @@ Public Class TextEditTests
         Ctl(Of ComboBox)("Cutscene").SelectedIndex = 1
         ClickChoosing(Ctl(Of Button)("Button1"), file)
         Assert.That(System.IO.File.ReadAllBytes(file).Take(2), [Is].EqualTo({&HFF, &HFE}))
-        Assert.That(System.IO.File.ReadAllLines(file).Where(Function(l) l <> ""), [Is].EqualTo({Line(1, 1, 1), Line(1, 1, 2), Line(1, 1, 3)}))
+        Assert.That(System.IO.File.ReadAllLines(file), [Is].EqualTo({Line(1, 1, 1), Line(1, 1, 2), Line(1, 1, 3)}))
     End Sub
 
     <Test>
