@@ -38,7 +38,7 @@ Public Class AnimationSwitch
         Next
     End Sub
     'When this form shows, we add the controls we need for the particular tab
-    Private Sub ActionSwitch_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub AnimationSwitch_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         'Check to make sure the form is being shown and not hidden
         If Me.Visible Then
             'First show Sonic's animation configuration
