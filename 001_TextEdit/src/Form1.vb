@@ -164,7 +164,7 @@ Public Class Form1
             ' Shorter text is padded with spaces up to the original length. This keeps every byte
             ' after it, including the terminator, where the game expects it.
             For i As Integer = cutlineptr + buffer.Length To cutlineptr + cuttextsize - 1
-                objhost.file(i) = CByte(&H20)
+                objhost.file(i) = &H20
             Next
         Else
             Label6.ForeColor = Drawing.Color.Red
@@ -327,7 +327,7 @@ Public Class Form1
             Label13.ForeColor = Drawing.Color.Black
             buffer.CopyTo(objhost.file, reclineptr)
             For i As Integer = reclineptr + buffer.Length To reclineptr + rectextsize - 1
-                objhost.file(i) = CByte(&H20)
+                objhost.file(i) = &H20
             Next
         Else
             Label13.ForeColor = Drawing.Color.Red
