@@ -62,7 +62,7 @@ Public Class LvlTexListTests
     End Sub
 
     Function Shown() As String()
-        Return {"TextBox1", "Label1", "TextAddr", "ObjAddr", "Label2"}.Select(Function(n) Plugin.Controls.Find(n, True)(0).Text).ToArray()
+        Return {"TextBox1", "Label1", "TextAddr", "ObjAddr", "Label2"}.Select(Function(n) Ctl(Of Control)(n).Text).ToArray()
     End Function
 
     <Test>
